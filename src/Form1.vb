@@ -1,0 +1,105 @@
+Imports System.IO
+Public Class Form1
+    Dim Root = ""
+    Dim Path = ""
+    Sub PlayList(ByVal Dir As String)
+        Dim NomFic As String
+        Dim Linteur(), Rq, Fichier As String
+        Dim Data As String = "#EXTM3U" & vbNewLine & vbNewLine
+        Linteur = TextBox1.Text.Split(";")
+        NomFic = Dir
+        ' Drops the drive prefix, e.g. "E:\music\Rock\Live" becomes "music\Rock\Live", which then
+        ' becomes "Rock-Live.m3u".
+        NomFic = Strings.Right(NomFic, Len(NomFic) - 3)
+        NomFic = Replace(NomFic, "\", "-")
+        NomFic = Replace(NomFic, "music-", "", 1, -1, CompareMethod.Text)
+        NomFic = Replace(NomFic, ":", "")
+        NomFic = Replace(NomFic, " -", "-")
+        NomFic = Replace(NomFic, "- ", "-")
+        NomFic = NomFic & ".m3u"
+        If LCase(NomFic) = "music.m3u" Then NomFic = "All.m3u"
+        ' The music folder itself, passed as "E:\music\", reduces to ".m3u" and is written as
+        ' All.m3u.
+        If LCase(NomFic) = ".m3u" Then NomFic = "All.m3u"
+        For Each Rq In Linteur
+            ' Every playlist also lists the files in all of its subfolders.
+            For Each Fichier In IO.Directory.GetFiles(Dir, "*." & Rq, System.IO.SearchOption.AllDirectories)
+                ' Entries are made relative to the drive root, e.g. "music\Rock\a.mp3", so they
+                ' resolve from where the playlist is written.
+                Data = Data & Strings.Right(Fichier, Len(Fichier) - InStr(Fichier, "\")) & vbNewLine & vbNewLine
+            Next
+        Next
+        File.WriteAllText(Root & NomFic, Data, System.Text.Encoding.Default)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim drive As DriveInfo
+        For Each drive In System.IO.DriveInfo.GetDrives()
+            If drive.IsReady Then
+                If IO.File.Exists(drive.RootDirectory.FullName & "version.sdk") Then
+                    ' Like is case-sensitive here, so the label is lowercased first. If several
+                    ' drives match, the last one wins.
+                    If LCase(drive.VolumeLabel) Like ("*sansa*") Then
+                        Root = drive.RootDirectory.FullName
+                        Path = drive.RootDirectory.FullName & "music\"
+                    End If
+                End If
+            End If
+        Next
+
+        If Root = "" Or Path = "" Then
+            MsgBox("Sansa player not found. There must be version.sdk file in the root directory of the player and the disk should contain ""Sansa"" in it's name (in the volume label).", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+
+
+        ' Deletion runs before any playlist is written, so new playlists are never removed.
+        If (DeleteRoot.Checked) Then
+            For Each Fichier In IO.Directory.GetFiles(Root, "*.m3u")
+                Dim Temp As String
+                Temp = Fichier
+                File.Delete(Temp)
+            Next
+        End If
+
+        If (DeleteAll.Checked) Then
+            For Each Fichier In IO.Directory.GetFiles(Root, "*.m3u", System.IO.SearchOption.AllDirectories)
+                Dim Temp As String
+                Temp = Fichier
+                File.Delete(Temp)
+            Next
+            For Each Fichier In IO.Directory.GetFiles(Root, "*.pla", System.IO.SearchOption.AllDirectories)
+                Dim Temp As String
+                Temp = Fichier
+                File.Delete(Temp)
+            Next
+
+        End If
+
+        PlayList(Path)
+
+
+        ' These nested loops reach exactly four folder levels below music.
+        For Each Fichier2 In System.IO.Directory.GetDirectories(Path)
+            Dim Temp As String
+            Temp = Fichier2
+            PlayList(Temp)
+            For Each Fichier3 In System.IO.Directory.GetDirectories(Temp)
+                Dim Temp2 As String
+                Temp2 = Fichier3
+                PlayList(Temp2)
+                For Each Fichier4 In System.IO.Directory.GetDirectories(Temp2)
+                    Dim Temp3 As String
+                    Temp3 = Fichier4
+                    PlayList(Temp3)
+                    For Each Fichier5 In System.IO.Directory.GetDirectories(Temp3)
+                        Dim Temp4 As String
+                        Temp4 = Fichier5
+                        PlayList(Temp4)
+                    Next
+                Next
+            Next
+        Next
+        MsgBox("Ta-da!", MsgBoxStyle.Information)
+    End Sub
+End Class
