@@ -10,8 +10,8 @@ Public Class Form1
         NomFic = Dir
         ' Drops the drive prefix, e.g. "E:\music\Rock\Live" becomes "music\Rock\Live", which then
         ' becomes "Rock-Live.m3u".
-        NomFic = Strings.Right(NomFic, Len(NomFic) - 3)
-        NomFic = Replace(NomFic, "\", "-")
+        NomFic = Strings.Right(NomFic, Len(NomFic) - Len(Root))
+        NomFic = Replace(NomFic, IO.Path.DirectorySeparatorChar, "-")
         NomFic = Replace(NomFic, "music-", "", 1, -1, CompareMethod.Text)
         NomFic = Replace(NomFic, ":", "")
         NomFic = Replace(NomFic, " -", "-")
@@ -26,7 +26,7 @@ Public Class Form1
             For Each Fichier In IO.Directory.GetFiles(Dir, "*." & Rq, System.IO.SearchOption.AllDirectories)
                 ' Entries are made relative to the drive root, e.g. "music\Rock\a.mp3", so they
                 ' resolve from where the playlist is written.
-                Data = Data & Strings.Right(Fichier, Len(Fichier) - InStr(Fichier, "\")) & vbNewLine & vbNewLine
+                Data = Data & Strings.Right(Fichier, Len(Fichier) - Len(Root)) & vbNewLine & vbNewLine
             Next
         Next
         File.WriteAllText(Root & NomFic, Data, System.Text.Encoding.Default)
@@ -36,12 +36,12 @@ Public Class Form1
         Dim drive As DriveInfo
         For Each drive In System.IO.DriveInfo.GetDrives()
             If drive.IsReady Then
-                If IO.File.Exists(drive.RootDirectory.FullName & "version.sdk") Then
+                If IO.File.Exists(IO.Path.Combine(drive.RootDirectory.FullName, "version.sdk")) Then
                     ' Like is case-sensitive here, so the label is lowercased first. If several
                     ' drives match, the last one wins.
                     If LCase(drive.VolumeLabel) Like ("*sansa*") Then
-                        Root = drive.RootDirectory.FullName
-                        Path = drive.RootDirectory.FullName & "music\"
+                        Root = drive.RootDirectory.FullName.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
+                        Path = Root & "music" & IO.Path.DirectorySeparatorChar
                     End If
                 End If
             End If
