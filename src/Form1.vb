@@ -34,6 +34,8 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim drive As DriveInfo
+        Root = ""
+        Path = ""
         For Each drive In System.IO.DriveInfo.GetDrives()
             If drive.IsReady Then
                 If IO.File.Exists(IO.Path.Combine(drive.RootDirectory.FullName, "version.sdk")) Then

@@ -16,8 +16,9 @@ Public Class Form1Tests
         Return Directory.GetFiles(Player).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray()
     End Function
 
-    ' Clicks the button and returns how many message boxes it showed (each one is closed).
-    Private Function Click(Optional deleteAll As Boolean = False) As Integer
+    ' Clicks the button (again after running between, if given) and returns how many message
+    ' boxes it showed (each one is closed).
+    Private Function Click(Optional deleteAll As Boolean = False, Optional between As Action = Nothing) As Integer
         Dim shown = 0
         Using form As New Sansastic_Playlist.Form1(), timer As New Timer With {.Interval = 100}
             form.Show()
@@ -29,6 +30,7 @@ Public Class Form1Tests
                                    End Sub
             timer.Start()
             CType(form.Controls("Button1"), Button).PerformClick()
+            If between IsNot Nothing Then between() : CType(form.Controls("Button1"), Button).PerformClick()
         End Using
         Return shown
     End Function
@@ -38,6 +40,16 @@ Public Class Form1Tests
         Lay("old.m3u", "music/a.mp3")
         Assert.Equal(1, Click())
         Assert.Equal({"old.m3u"}, RootFiles())
+    End Sub
+
+    <Fact>
+    Public Sub PlayerGoneSinceLastClickShowsMessageAndTouchesNothing()
+        Lay("version.sdk", "music/a.mp3")
+        Assert.Equal(2, Click(between:=Sub()
+                                           File.Delete(Path.Combine(Player, "version.sdk"))
+                                           Directory.Delete(Path.Combine(Player, "music"), True)
+                                       End Sub))
+        Assert.Equal({"All.m3u"}, RootFiles())
     End Sub
 
     <Fact>
