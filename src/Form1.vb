@@ -4,9 +4,9 @@ Public Class Form1
     Dim Path = ""
     Sub PlayList(ByVal Dir As String)
         Dim NomFic As String
-        Dim Linteur(), Rq, Fichier As String
+        Dim Extensions(), Extension, Fichier As String
         Dim Data As String = "#EXTM3U" & vbNewLine & vbNewLine
-        Linteur = TextBox1.Text.Split(";")
+        Extensions = TextBox1.Text.Split(";")
         NomFic = Dir
         ' Drops the drive prefix, e.g. "E:\music\Rock\Live" becomes "music\Rock\Live", which then
         ' becomes "Rock-Live.m3u".
@@ -21,9 +21,9 @@ Public Class Form1
         ' The music folder itself, passed as "E:\music\", reduces to ".m3u" and is written as
         ' All.m3u.
         If LCase(NomFic) = ".m3u" Then NomFic = "All.m3u"
-        For Each Rq In Linteur
+        For Each Extension In Extensions
             ' Every playlist also lists the files in all of its subfolders.
-            For Each Fichier In IO.Directory.GetFiles(Dir, "*." & Rq, System.IO.SearchOption.AllDirectories)
+            For Each Fichier In IO.Directory.GetFiles(Dir, "*." & Extension, System.IO.SearchOption.AllDirectories)
                 ' Entries are made relative to the drive root, e.g. "music\Rock\a.mp3", so they
                 ' resolve from where the playlist is written.
                 Data = Data & Strings.Right(Fichier, Len(Fichier) - Len(Root)) & vbNewLine & vbNewLine
