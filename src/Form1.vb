@@ -58,22 +58,16 @@ Public Class Form1
         ' Deletion runs before any playlist is written, so new playlists are never removed.
         If (DeleteRoot.Checked) Then
             For Each Fichier In IO.Directory.GetFiles(Root, "*.m3u")
-                Dim Temp As String
-                Temp = Fichier
-                File.Delete(Temp)
+                File.Delete(Fichier)
             Next
         End If
 
         If (DeleteAll.Checked) Then
             For Each Fichier In IO.Directory.GetFiles(Root, "*.m3u", System.IO.SearchOption.AllDirectories)
-                Dim Temp As String
-                Temp = Fichier
-                File.Delete(Temp)
+                File.Delete(Fichier)
             Next
             For Each Fichier In IO.Directory.GetFiles(Root, "*.pla", System.IO.SearchOption.AllDirectories)
-                Dim Temp As String
-                Temp = Fichier
-                File.Delete(Temp)
+                File.Delete(Fichier)
             Next
 
         End If
