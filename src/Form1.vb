@@ -76,21 +76,13 @@ Public Class Form1
 
 
         ' These nested loops reach exactly four folder levels below music.
-        For Each Fichier2 In System.IO.Directory.GetDirectories(Path)
-            Dim Temp As String
-            Temp = Fichier2
+        For Each Temp In System.IO.Directory.GetDirectories(Path)
             PlayList(Temp)
-            For Each Fichier3 In System.IO.Directory.GetDirectories(Temp)
-                Dim Temp2 As String
-                Temp2 = Fichier3
+            For Each Temp2 In System.IO.Directory.GetDirectories(Temp)
                 PlayList(Temp2)
-                For Each Fichier4 In System.IO.Directory.GetDirectories(Temp2)
-                    Dim Temp3 As String
-                    Temp3 = Fichier4
+                For Each Temp3 In System.IO.Directory.GetDirectories(Temp2)
                     PlayList(Temp3)
-                    For Each Fichier5 In System.IO.Directory.GetDirectories(Temp3)
-                        Dim Temp4 As String
-                        Temp4 = Fichier5
+                    For Each Temp4 In System.IO.Directory.GetDirectories(Temp3)
                         PlayList(Temp4)
                     Next
                 Next
