@@ -76,14 +76,14 @@ Public Class Form1
 
 
         ' These nested loops reach exactly four folder levels below music.
-        For Each Temp In System.IO.Directory.GetDirectories(Path)
-            PlayList(Temp)
-            For Each Temp2 In System.IO.Directory.GetDirectories(Temp)
-                PlayList(Temp2)
-                For Each Temp3 In System.IO.Directory.GetDirectories(Temp2)
-                    PlayList(Temp3)
-                    For Each Temp4 In System.IO.Directory.GetDirectories(Temp3)
-                        PlayList(Temp4)
+        For Each Dir1 In System.IO.Directory.GetDirectories(Path)
+            PlayList(Dir1)
+            For Each Dir2 In System.IO.Directory.GetDirectories(Dir1)
+                PlayList(Dir2)
+                For Each Dir3 In System.IO.Directory.GetDirectories(Dir2)
+                    PlayList(Dir3)
+                    For Each Dir4 In System.IO.Directory.GetDirectories(Dir3)
+                        PlayList(Dir4)
                     Next
                 Next
             Next
